@@ -235,8 +235,11 @@ Public Class frmMain
             ' minus the drive count (5 drives leave 21 items). Any other count means a drive was
             ' added or removed since the last refresh.
             If My.Computer.FileSystem.Drives.Count <> 26 - cbDriverName.Items.Count Then
-                CouldUseName()
-                WhenDriveChanged()
+                ' The refresh runs on the window's thread, after any click that is under way.
+                Me.Invoke(Sub()
+                              CouldUseName()
+                              WhenDriveChanged()
+                          End Sub)
             End If
             Threading.Thread.Sleep(10)
         End While

@@ -108,10 +108,14 @@ Public Class JobTests
     Public Sub ChangesMadeElsewhereAreFollowed()
         Dim dir = Folder()
         Using app As New Program()
+            ' The watch must change the window on the window's own thread, not on its own.
+            Dim offThread = False
+            app.Ui(Sub() AddHandler app.Form.cbDriverName.SelectedIndexChanged, Sub() offThread = offThread OrElse app.Form.InvokeRequired)
             Program.Subst("G: " & dir)
             Assert.True(Program.WaitUntil(Function() app.Items.SequenceEqual({"虚拟盘符 G: " & dir}) AndAlso Not app.Letters.Contains("G:")))
             Program.Subst("G: /d")
             Assert.True(Program.WaitUntil(Function() app.Items.Length = 0 AndAlso app.Letters.Contains("G:")))
+            Assert.False(offThread)
         End Using
     End Sub
 
