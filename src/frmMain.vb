@@ -233,8 +233,9 @@ Public Class frmMain
         While True
             ' The combo box holds only letters not in use, so after a refresh its count is 26
             ' minus the drive count (5 drives leave 21 items). Any other count means a drive was
-            ' added or removed since the last refresh.
-            If My.Computer.FileSystem.Drives.Count <> 26 - cbDriverName.Items.Count Then
+            ' added or removed since the last refresh. The count is read on the window's thread, so
+            ' never in the middle of a refresh.
+            If My.Computer.FileSystem.Drives.Count <> 26 - Me.Invoke(Function() cbDriverName.Items.Count) Then
                 ' The refresh runs on the window's thread, after any click that is under way.
                 Me.Invoke(Sub()
                               CouldUseName()
