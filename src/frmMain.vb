@@ -60,9 +60,7 @@ Public Class frmMain
     End Function
 
     Private Function GetTmpFileName() As String
-        Dim TmpDirectory As String
-        TmpDirectory = My.Computer.FileSystem.GetTempFileName
-        GetTmpFileName = TmpDirectory
+        GetTmpFileName = My.Computer.FileSystem.GetTempFileName
     End Function
 
     Private Sub AddItemToList(ByVal keyStr As String, ByVal subStr As String)
