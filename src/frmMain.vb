@@ -195,8 +195,8 @@ Public Class frmMain
     Private Sub tsddBtnLook_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles tsddBtnLook.DropDownItemClicked
         ' Items are matched by position, so the drop-down order must stay large icon, small icon,
         ' details, list, tile.
-        Dim strItem As Integer = e.ClickedItem.GetHashCode
-        Select Case strItem
+        Dim clickedHash As Integer = e.ClickedItem.GetHashCode
+        Select Case clickedHash
             Case tsddBtnLook.DropDownItems(0).GetHashCode
                 lvDiskList.View = View.LargeIcon
             Case tsddBtnLook.DropDownItems(1).GetHashCode
