@@ -210,7 +210,7 @@ Public Class frmMain
         End Select
     End Sub
 
-    Private Sub tsBtnDirSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDirSelect.Click
+    Private Sub btnDirSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDirSelect.Click
         If fbdDir.ShowDialog = DialogResult.OK Then
             txtDir.Text = fbdDir.SelectedPath
         End If
