@@ -30,7 +30,7 @@ Public Class frmMain
     End Sub
 
     Private Sub initVMDir()
-        Dim str As String
+        Dim strDriveName As String
         Dim strDir As String
         ' The TextBox is used only to split the output into lines.
         Dim txt As New TextBox
@@ -39,24 +39,24 @@ Public Class frmMain
         For i As Integer = 0 To txt.Lines.Length - 1
             'SUBST the command substitutes a path for a drive letter.
             If txt.Lines(i).Contains("\: => ") Then
-                str = Mid(txt.Lines(i), 1, 2)
+                strDriveName = Mid(txt.Lines(i), 1, 2)
                 ' Each mapping line reads like "B:\: => C:\Data", so the first two characters give
                 ' "B:" and everything after the first 8 characters ("B:\: => ") gives "C:\Data".
                 strDir = txt.Lines(i).Substring(8)
-                AddItemToList(str, strDir)
+                AddItemToList(strDriveName, strDir)
             End If
         Next
         txt.Dispose()
     End Sub
 
     Private Function RunCommand(ByVal command As String) As String
-        Dim str As String = GetTmpFileName()
-        Dim cmd As String = "cmd.exe /c " & command & " > """ & str & """"
+        Dim strTmpFile As String = GetTmpFileName()
+        Dim cmd As String = "cmd.exe /c " & command & " > """ & strTmpFile & """"
         ' Waits with no timeout, so the output file is complete before it is read.
         Shell(cmd, AppWinStyle.Hide, True, -1)
         ' Trim makes an empty result compare equal to "", which the callers treat as success.
-        RunCommand = My.Computer.FileSystem.ReadAllText(str, System.Text.Encoding.Default).Trim
-        My.Computer.FileSystem.DeleteFile(str)
+        RunCommand = My.Computer.FileSystem.ReadAllText(strTmpFile, System.Text.Encoding.Default).Trim
+        My.Computer.FileSystem.DeleteFile(strTmpFile)
     End Function
 
     Private Function GetTmpFileName() As String
