@@ -281,18 +281,18 @@ Public Class frmMain
                 valueLines = valueLines & Strings.Left(txt.Lines(k), 2)
             Next
 
-            'y 临时存放待移除项目的文字；i listview的行数；j y的索引
-            Dim y(0) As String
+            'removeTexts 临时存放待移除项目的文字；i listview的行数；j removeTexts的索引
+            Dim removeTexts(0) As String
             Dim j, i As Integer
             For i = 0 To lvDiskList.Items.Count - 1
                 tmpStr = Strings.Right(lvDiskList.Items(i).Text, 2)
                 If Not (valueLines.Contains(tmpStr)) Then
-                    ReDim Preserve y(y.Length)
-                    y(y.Length - 1) = "虚拟盘符 " & tmpStr
+                    ReDim Preserve removeTexts(removeTexts.Length)
+                    removeTexts(removeTexts.Length - 1) = "虚拟盘符 " & tmpStr
                 End If
             Next
-            For j = 1 To y.Length - 1
-                lvDiskList.Items.Remove(lvDiskList.FindItemWithText(y(j)))
+            For j = 1 To removeTexts.Length - 1
+                lvDiskList.Items.Remove(lvDiskList.FindItemWithText(removeTexts(j)))
             Next
         ElseIf Diff = 0 Then
             '不操作
