@@ -1,4 +1,4 @@
-Public Class JobTests
+Public Class frmMainTests
 
     Private Shared Function Folder() As String
         Return IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath, IO.Path.GetRandomFileName)).FullName
