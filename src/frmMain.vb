@@ -106,7 +106,7 @@ Public Class frmMain
                 PushResult(res)
         End Select
     End Sub
-    Private Sub btnVM_Click()
+    Private Sub AddSelectedVMDisk()
         '检测是否有目录选择
         If txtDir.Text = "" Then
             Exit Sub
@@ -126,7 +126,7 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub btnUnVM_Click()
+    Private Sub RemoveSelectedVMDisk()
         If lvDiskList.SelectedIndices.Count = 0 Then
             PushResult("未选中欲卸载的盘符！")
             Exit Sub
@@ -176,13 +176,13 @@ Public Class frmMain
     Private Sub btnDel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDel.Click
         ' The button is enabled again only when an item is selected.
         btnDel.Enabled = False
-        btnUnVM_Click()
+        RemoveSelectedVMDisk()
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         '单击时禁止单击，防止不小心的多次单击
         btnAdd.Enabled = False
-        btnVM_Click()
+        AddSelectedVMDisk()
         '可用后恢复
         btnAdd.Enabled = True
     End Sub
